@@ -189,7 +189,7 @@ Module routine
             opt_diag(3) = True
             pas_th = 1
             color_th = Color.FromArgb(-16744320)
-            type_line_th = 0
+            type_line_th = 3
 
             opt_diag(4) = True
             pas_hr = 10
@@ -200,7 +200,7 @@ Module routine
             opt_diag(5) = True
             pas_v = 0.01
             color_v = Color.FromArgb(-8355712)
-            type_line_v = 3
+            type_line_v = 0
             opt_diag(6) = False
             color_pvs = Color.FromArgb(-16777216)
             Erase USERLINE
