@@ -45,8 +45,11 @@ Public Class preferences
         couleur_fond.BackColor = color_fond
         ' bornes
         g_temp.Value = t_min_diag
+        g_temp.Tag = g_temp.Value
         d_temp.Value = t_max_diag
+        d_temp.Tag = d_temp.Value
         r_temp.Value = r_max_diag
+        r_temp.Tag = r_temp.Value
         Dim pas As Single
         '
         ' charge valeurs isothermes
