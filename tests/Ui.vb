@@ -12,16 +12,24 @@ Friend Module Ui
         ctl.GetType().GetMethod(onEvent, Hidden).Invoke(ctl, New Object() {e})
     End Sub
 
-    ''' <summary>Runs act; each message box it opens is answered with reply. Returns "caption: text" of each.</summary>
+    Private ReadOnly answered As New HashSet(Of Form)
+    Private ReadOnly lists As New Stack(Of List(Of String))
+    Private ReadOnly replies As New Stack(Of DialogResult)
+
+    ''' <summary>
+    ''' Runs act; each message box it opens is answered with reply. Returns "caption: text" of each.
+    ''' Nested calls answer for the innermost one.
+    ''' </summary>
     Function Boxes(ByVal act As Action, Optional ByVal reply As DialogResult = DialogResult.OK) As List(Of String)
         Dim seen As New List(Of String)
-        Dim done As New HashSet(Of Form)
+        lists.Push(seen)
+        replies.Push(reply)
         Dim t As New Timer With {.Interval = 50}
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
-                                   If f.GetType().Name = "MessageBoxForm" AndAlso done.Add(f) Then
-                                       seen.Add(f.Text & ": " & CStr(f.GetType().GetField("msgbox_text", Hidden).GetValue(f)).Trim())
-                                       f.DialogResult = reply
+                                   If f.GetType().Name = "MessageBoxForm" AndAlso answered.Add(f) Then
+                                       lists.Peek().Add(f.Text & ": " & CStr(f.GetType().GetField("msgbox_text", Hidden).GetValue(f)).Trim())
+                                       f.DialogResult = replies.Peek()
                                    End If
                                Next
                            End Sub
@@ -30,8 +38,34 @@ Friend Module Ui
             act()
         Finally
             t.Dispose()
+            lists.Pop()
+            replies.Pop()
         End Try
         Return seen
+    End Function
+
+    ''' <summary>Once a form of type T shows, runs act on it from this thread's message loop.</summary>
+    Sub WhenShown(Of T As Form)(ByVal act As Action(Of T))
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   Dim f = Application.OpenForms.OfType(Of T)().FirstOrDefault()
+                                   If f Is Nothing OrElse Not f.Visible Then Exit Sub
+                                   timer.Dispose()
+                                   act(f)
+                               End Sub
+        timer.Start()
+    End Sub
+
+    ''' <summary>
+    ''' Starts this test assembly as a process of its own (its entry point drives the program) and
+    ''' returns the exit code, or -1 when it has not ended within a minute.
+    ''' </summary>
+    Function RunAsProcess() As Integer
+        Dim child = Process.Start(New ProcessStartInfo(Process.GetCurrentProcess().MainModule.FileName,
+                                                       """" & Reflection.Assembly.GetExecutingAssembly().Location & """") With {.UseShellExecute = False})
+        If child.WaitForExit(60000) Then Return child.ExitCode
+        child.Kill()
+        Return -1
     End Function
 
     ''' <summary>Runs act on a thread of its own, for code that ends its thread's message loop.</summary>

@@ -110,8 +110,8 @@ Public Class JobTests
         Assert.Equal("45,12346", calc.TextBox3.Text)
         calc.TextBox3.Text = "1.2.3"
         Dim shown = Boxes(Sub() Raise(calc.TextBox3, "OnLostFocus", EventArgs.Empty))
-        Assert.Equal({"Donnée erronée: Valeur non numérique"}, shown)
         Assert.Equal("", calc.TextBox3.Text)
+        Assert.Equal({"Donnée erronée: Valeur non numérique"}, shown)
     End Sub
 
     <Fact>
@@ -155,20 +155,5 @@ Public Class JobTests
         Assert.Equal(Color.Blue, calc.LinkLabel1.LinkColor)
         Raise(calc.LinkLabel1, "OnMouseLeave", EventArgs.Empty)
         Assert.Equal(SystemColors.Control, calc.LinkLabel1.LinkColor)
-    End Sub
-End Class
-
-''' <summary>Quit closes every form of the process, so no other form may be open meanwhile.</summary>
-Public Class QuitTest
-
-    <Fact>
-    Public Sub Quit_EndsTheProgram()
-        Dim closed As Boolean
-        OnOwnThread(Sub()
-                        Dim f = CalcForm.Create()
-                        f.Button2.PerformClick()
-                        closed = f.IsDisposed
-                    End Sub)
-        Assert.True(closed)
     End Sub
 End Class

@@ -9,21 +9,15 @@ Friend Module Diag
         Dim boxes As List(Of String) = Nothing
         Dim failure As Exception = Nothing
         OnOwnThread(Sub()
-                        Dim t As New Timer With {.Interval = 100}
-                        AddHandler t.Tick, Sub()
-                                               Dim d = Application.OpenForms.OfType(Of Diagramme)().FirstOrDefault()
-                                               If d Is Nothing OrElse Not d.Visible Then Exit Sub
-                                               t.Stop()
-                                               Try
-                                                   check(d)
-                                               Catch ex As Exception
-                                                   failure = ex
-                                               End Try
-                                               d.Close()
-                                           End Sub
-                        t.Start()
+                        WhenShown(Of Diagramme)(Sub(d)
+                                                    Try
+                                                        check(d)
+                                                    Catch ex As Exception
+                                                        failure = ex
+                                                    End Try
+                                                    d.Close()
+                                                End Sub)
                         boxes = Ui.Boxes(AddressOf routine.main, reply)
-                        t.Dispose()
                     End Sub)
         If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
         Return boxes

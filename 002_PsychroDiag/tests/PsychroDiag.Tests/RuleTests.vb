@@ -1,0 +1,137 @@
+Imports PsychroDiag
+
+''' <summary>The rules PsychroDiag's jobs rest on.</summary>
+Public Class RuleTests
+
+    Private Shared ReadOnly ini As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "PsychroDiag.ini")
+
+    ''' <summary>Every chart setting main reads, as text.</summary>
+    Private Shared Function Settings() As String
+        Return String.Join(" ", New Object() {altit_def, type_diag, coeff_h_1, coeff_h_2, coeff_h_3, color_fond.ToArgb(), t_min_diag, t_max_diag, r_max_diag,
+            pas_ts, color_ts.ToArgb(), type_line_ts, pas_r, color_r.ToArgb(), type_line_r, pas_h, color_h.ToArgb(), type_line_h,
+            pas_th, color_th.ToArgb(), type_line_th, pas_hr, color_hr.ToArgb(), color_hr2.ToArgb(), type_line_hr,
+            pas_v, color_v.ToArgb(), type_line_v, color_pvs.ToArgb(), String.Join(",", opt_diag)})
+    End Function
+
+    ''' <summary>Runs act with the settings file as the test leaves it, then puts the shipped file back.</summary>
+    Private Shared Sub WithIni(ByVal act As Action)
+        Dim shipped = IO.File.ReadAllBytes(ini)
+        Try
+            act()
+        Finally
+            IO.File.WriteAllBytes(ini, shipped)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ValeurFich_ReadsTheTextAfterTheLastEqualsSign()
+        Assert.Equal(0, valeur_fich("altitude (m) =0"))
+        Assert.Equal(0.01F, valeur_fich("Pas (0.005,0.01,0.02,0.05 (m3/kgas)) =0,01"))
+        Assert.Equal(-12490271.0F, valeur_fich("Couleur Isothermes =-12490271"))
+        Assert.Equal(1, valeur_fich("Afficher Isochores ="))
+    End Sub
+
+    <Fact>
+    Public Sub MissingOrShortFile_IsRebuiltAndStartsWithTheSameDefaultsAsTheShippedFile()
+        Diag.Run(Sub(d)
+                 End Sub)
+        Dim shipped = IO.File.ReadAllBytes(ini)
+        Dim fromFile = Settings()
+        WithIni(Sub()
+                    For Each spoil As Action In {Sub() IO.File.Delete(ini), Sub() IO.File.WriteAllLines(ini, IO.File.ReadAllLines(ini).Take(20))}
+                        spoil()
+                        opt_diag(6) = True : type_line_v = 9
+                        Dim boxes = Diag.Run(Sub(d)
+                                             End Sub)
+                        Assert.Equal("ERREUR DE LECTURE DE FICHIER INITIALISATION", boxes.Single().Split(":"c)(0))
+                        Assert.Equal(shipped, IO.File.ReadAllBytes(ini))
+                        Assert.Equal(fromFile, Settings())
+                    Next
+                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Sauver_WritesAFileThatMainReadsBackToTheSameSettings()
+        WithIni(Sub()
+                    Dim saved As String = Nothing
+                    Diag.Run(Sub(d)
+                                 d.Button1.PerformClick()
+                                 Dim p = PsychroDiag.My.MyProject.Forms.preferences
+                                 p.diag1.Checked = True
+                                 p.p_r.SelectedIndex = 0
+                                 p.p_v.SelectedIndex = 2
+                                 p.type_v.SelectedIndex = 2
+                                 Raise(p.Check_ts, "OnClick", EventArgs.Empty)
+                                 Raise(p.Check_pvs, "OnClick", EventArgs.Empty)
+                                 p.g_temp.Value = -10
+                                 Raise(p.g_temp, "OnClick", EventArgs.Empty)
+                                 p.alt_def.Text = "1200"
+                                 Boxes(Sub() p.appliquer.PerformClick())
+                                 altit_def = 1200
+                                 saved = Settings()
+                             End Sub)
+                    Assert.Contains(" 2 1,0045 2,498 0,00188 ", saved)
+                    Assert.EndsWith("False,True,True,True,True,True,True", saved)
+                    Diag.Run(Sub(d)
+                             End Sub)
+                    Assert.Equal(saved, Settings())
+                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PreferenceBounds_RollBackToTheLastAcceptedValue()
+        Diag.Run(Sub(d)
+                     d.Button1.PerformClick()
+                     Dim p = PsychroDiag.My.MyProject.Forms.preferences
+                     p.d_temp.Value = 10
+                     Raise(p.d_temp, "OnClick", EventArgs.Empty)
+                     Assert.Equal(55D, p.d_temp.Value)
+                     p.r_temp.Value = 5
+                     Raise(p.r_temp, "OnClick", EventArgs.Empty)
+                     Assert.Equal(30D, p.r_temp.Value)
+                     p.d_temp.Value = 35
+                     Raise(p.d_temp, "OnClick", EventArgs.Empty)
+                     p.g_temp.Value = 10
+                     Raise(p.g_temp, "OnClick", EventArgs.Empty)
+                     Assert.Equal(-15D, p.g_temp.Value)
+                     Assert.Equal({-15S, 35S, 30S}, {t_min_diag, t_max_diag, r_max_diag})
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AltitudeCleaning_RefusesLettersAndEmptiesTextThatIsNoNumber()
+        Diag.Run(Sub(d)
+                     d.Altitude.Text = "12a0"
+                     Dim shown = Boxes(Sub() Raise(d.Altitude, "OnKeyDown", New KeyEventArgs(Keys.Enter)))
+                     Assert.Equal({"Donnée erronée: Valeur non numérique"}, shown)
+                     Assert.Equal("120", d.Altitude.Text)
+                     d.Altitude.Text = "1.2.3"
+                     shown = Boxes(Sub() Raise(d.Altitude, "OnKeyDown", New KeyEventArgs(Keys.Enter)))
+                     Assert.Single(shown)
+                     Assert.Equal("0", d.Altitude.Text)
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ZoomCorners_RoundTowardZeroToFiveAndANarrowZoomChangesNothing()
+        Diag.Run(Sub(d)
+                     d.zoom.PerformClick()
+                     Raise(d.fond, "OnMouseDown", JobTests.Mouse(JobTests.At(d, -12.4F, 12.6F), MouseButtons.Left))
+                     Raise(d.fond, "OnMouseDown", JobTests.Mouse(JobTests.At(d, 13, 2), MouseButtons.Left))
+                     Assert.Equal({-15D, 55D, 30D}, {d.gtemp.Value, d.dtemp.Value, d.rtemp.Value})
+                     Assert.False(zoom_diag)
+                     d.zoom.PerformClick()
+                     Raise(d.fond, "OnMouseDown", JobTests.Mouse(JobTests.At(d, -12.4F, 12.6F), MouseButtons.Left))
+                     Raise(d.fond, "OnMouseDown", JobTests.Mouse(JobTests.At(d, 33, 2), MouseButtons.Left))
+                     Assert.Equal({-10D, 30D, 13D}, {d.gtemp.Value, d.dtemp.Value, d.rtemp.Value})
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Arrondi_RoundsToTheNearestHalfTenth()
+        Assert.Equal(2.35, arrondi(2.34), 4)
+        Assert.Equal(2.4, arrondi(2.37), 4)
+        Assert.Equal(2.3, arrondi(2.31), 4)
+        Assert.Equal(-1.2, arrondi(-1.23), 4)
+    End Sub
+End Class
