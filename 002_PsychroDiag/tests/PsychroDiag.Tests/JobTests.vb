@@ -243,7 +243,6 @@ Public Class JobTests
                                   Boxes(Sub() p.alt_def.Text = "3500"))
                      Assert.Equal("0", p.alt_def.Text)
                      p.r_temp.Value = 20
-                     Raise(p.r_temp, "OnClick", EventArgs.Empty)
                      Assert.Equal(20, r_max_diag)
 
                      Dim picked As New Timer With {.Interval = 50}
@@ -274,11 +273,13 @@ Public Class JobTests
                          d.Button1.PerformClick()
                          Dim p = PsychroDiag.My.MyProject.Forms.preferences
                          p.p_hr.SelectedIndex = 2
+                         p.g_temp.Value = -10
                          Assert.Equal({"PARAMETRES SAUVEGARDES: Le fichier préférences a été mis à jour."}, Boxes(Sub() p.appliquer.PerformClick()))
                          Assert.Single(Boxes(Sub() p.Restaurer.PerformClick(), DialogResult.No))
-                         Assert.Equal(20, pas_hr)
+                         Assert.Equal({20S, -10S}, {pas_hr, t_min_diag})
                          Boxes(Sub() p.Restaurer.PerformClick(), DialogResult.Yes)
                          Assert.Equal(10, pas_hr)
+                         Assert.Equal(-15, t_min_diag)
                          Assert.Equal("10 %", p.p_hr.Text)
                          p.Quitter.PerformClick()
                          Assert.True(p.IsDisposed)

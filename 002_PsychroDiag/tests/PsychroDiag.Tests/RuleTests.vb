@@ -64,7 +64,6 @@ Public Class RuleTests
                                  Raise(p.Check_ts, "OnClick", EventArgs.Empty)
                                  Raise(p.Check_pvs, "OnClick", EventArgs.Empty)
                                  p.g_temp.Value = -10
-                                 Raise(p.g_temp, "OnClick", EventArgs.Empty)
                                  p.alt_def.Text = "1200"
                                  Boxes(Sub() p.appliquer.PerformClick())
                                  altit_def = 1200
@@ -84,15 +83,11 @@ Public Class RuleTests
                      d.Button1.PerformClick()
                      Dim p = PsychroDiag.My.MyProject.Forms.preferences
                      p.d_temp.Value = 10
-                     Raise(p.d_temp, "OnClick", EventArgs.Empty)
                      Assert.Equal(55D, p.d_temp.Value)
                      p.r_temp.Value = 5
-                     Raise(p.r_temp, "OnClick", EventArgs.Empty)
                      Assert.Equal(30D, p.r_temp.Value)
                      p.d_temp.Value = 35
-                     Raise(p.d_temp, "OnClick", EventArgs.Empty)
                      p.g_temp.Value = 10
-                     Raise(p.g_temp, "OnClick", EventArgs.Empty)
                      Assert.Equal(-15D, p.g_temp.Value)
                      Assert.Equal({-15S, 35S, 30S}, {t_min_diag, t_max_diag, r_max_diag})
                  End Sub)
