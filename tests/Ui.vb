@@ -1,15 +1,15 @@
 Imports System.Reflection
 
 ''' <summary>
-''' Test helper: raises a control's events as the user would, and answers the message boxes that
+''' Test helper: raises a control's or component's events as the user would, and answers the message boxes that
 ''' open meanwhile.
 ''' </summary>
 Friend Module Ui
-    Private Const Hidden As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+    Friend Const Hidden As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
 
     ''' <summary>Calls a protected On... method, so the event reaches the form's handler.</summary>
-    Sub Raise(ByVal ctl As Control, ByVal onEvent As String, ByVal e As EventArgs)
-        ctl.GetType().GetMethod(onEvent, Hidden).Invoke(ctl, New Object() {e})
+    Sub Raise(ByVal target As Object, ByVal onEvent As String, ByVal e As EventArgs)
+        target.GetType().GetMethod(onEvent, Hidden).Invoke(target, New Object() {e})
     End Sub
 
     Private ReadOnly answered As New HashSet(Of Form)

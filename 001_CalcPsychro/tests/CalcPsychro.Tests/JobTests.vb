@@ -18,16 +18,16 @@ Public MustInherit Class CalcForm
 
     Friend Shared Function Create() As Calculatrice
         Dim app As New CalcPsychro.My.MyApplication()
-        Dim hidden = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
-        app.GetType().GetMethod("OnCreateMainForm", hidden).Invoke(app, Nothing)
-        Dim f = CType(app.GetType().GetProperty("MainForm", hidden).GetValue(app), Calculatrice)
+        app.GetType().GetMethod("OnCreateMainForm", Hidden).Invoke(app, Nothing)
+        Dim f = CType(app.GetType().GetProperty("MainForm", Hidden).GetValue(app), Calculatrice)
         f.Show()
         Return f
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
         calc.Dispose()
-        CalcPsychro.My.MyProject.Forms.pressepapier.Dispose()
+        ' Setting a default form to Nothing disposes it only if one was made.
+        CalcPsychro.My.MyProject.Forms.pressepapier = Nothing
     End Sub
 
     ''' <summary>Types the two inputs and presses Calculer; returns the message boxes shown.</summary>

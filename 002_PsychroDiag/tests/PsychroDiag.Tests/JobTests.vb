@@ -202,7 +202,7 @@ Public Class JobTests
                      Using g = Graphics.FromImage(page)
                          g.Clear(Color.White)
                          Dim e As New Printing.PrintPageEventArgs(g, New Rectangle(0, 0, 1169, 827), New Rectangle(0, 0, 1169, 827), Nothing)
-                         d.Prt_diag.GetType().GetMethod("OnPrintPage", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(d.Prt_diag, {e})
+                         Raise(d.Prt_diag, "OnPrintPage", e)
                      End Using
                      Assert.InRange(xmax, 1100, 1169)
                      Assert.InRange(ymax, 750, 827)
