@@ -570,6 +570,7 @@ Public Class preferences
 
     ' Bornes des températures
     Private Sub g_temp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles g_temp.Click, g_temp.ValueChanged
+        If charge Then Exit Sub
         ' The span between the bounds must exceed 25 °C, otherwise the last accepted value kept in
         ' Tag is put back; e.g. -15 and 55 give 70 and pass, 10 and 35 give 25 and are refused.
         ' The value kept becomes the new Tag and t_min_diag.
@@ -587,6 +588,7 @@ Public Class preferences
     ''' Same 25 °C span rule as g_temp_Click, applied to the upper bound.
     ''' </summary>
     Private Sub d_temp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles d_temp.Click, d_temp.ValueChanged
+        If charge Then Exit Sub
         If d_temp.Value - g_temp.Value > 25 Then
             If charge = False Then
                 diag_ah(Diagramme.fond, Nothing, g_temp.Value, d_temp.Value, r_temp.Value, alt_def.Text)
@@ -599,6 +601,7 @@ Public Class preferences
 
     ' Bornes humidités absolues
     Private Sub r_temp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles r_temp.Click, r_temp.ValueChanged
+        If charge Then Exit Sub
         ' Accepted range is 10 to 40 g/kgas, narrower than the control's own Minimum of 5;
         ' anything outside reverts to the value in Tag.
         If r_temp.Value > 9 And r_temp.Value < 41 Then

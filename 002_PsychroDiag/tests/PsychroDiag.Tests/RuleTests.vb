@@ -53,10 +53,12 @@ Public Class RuleTests
     <Fact>
     Public Sub Sauver_WritesAFileThatMainReadsBackToTheSameSettings()
         WithIni(Sub()
+                    IO.File.WriteAllText(ini, IO.File.ReadAllText(ini).Replace("(°C)=55", "(°C)=50").Replace("(g/kgas)=30", "(g/kgas)=29"))
                     Dim saved As String = Nothing
                     Diag.Run(Sub(d)
                                  d.Button1.PerformClick()
                                  Dim p = PsychroDiag.My.MyProject.Forms.preferences
+                                 Assert.Equal({50D, 29D}, {p.d_temp.Value, p.r_temp.Value})
                                  p.diag1.Checked = True
                                  p.p_r.SelectedIndex = 0
                                  p.p_v.SelectedIndex = 2
@@ -69,7 +71,7 @@ Public Class RuleTests
                                  altit_def = 1200
                                  saved = Settings()
                              End Sub)
-                    Assert.Contains(" 2 1,0045 2,498 0,00188 ", saved)
+                    Assert.Contains(" 2 1,0045 2,498 0,00188 -1 -10 50 29 ", saved)
                     Assert.EndsWith("False,True,True,True,True,True,True", saved)
                     Diag.Run(Sub(d)
                              End Sub)
