@@ -57,12 +57,12 @@ Friend Module Ui
     End Sub
 
     ''' <summary>
-    ''' Starts this test assembly as a process of its own (its entry point drives the program) and
-    ''' returns the exit code, or -1 when it has not ended within a minute.
+    ''' Starts this test assembly as a process of its own (its entry point drives the program, given
+    ''' args) and returns the exit code, or -1 when it has not ended within a minute.
     ''' </summary>
-    Function RunAsProcess() As Integer
+    Function RunAsProcess(Optional ByVal args As String = "") As Integer
         Dim child = Process.Start(New ProcessStartInfo(Process.GetCurrentProcess().MainModule.FileName,
-                                                       """" & Reflection.Assembly.GetExecutingAssembly().Location & """") With {.UseShellExecute = False})
+                                                       """" & Reflection.Assembly.GetExecutingAssembly().Location & """ " & args) With {.UseShellExecute = False})
         If child.WaitForExit(60000) Then Return child.ExitCode
         child.Kill()
         Return -1

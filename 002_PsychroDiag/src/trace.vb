@@ -96,8 +96,8 @@ Module trace
         Dim fo4 As Font                     'Déclaration de la fonte fo4
         Dim w As SizeF                      'Déclaration de la dimension du texte w
         Dim lmax As Single                  'Longueur maximale
-        Dim dy(8) As Single                 'Déclaration du tableau dy(8)
-        Dim tm(8) As Single                 'Déclaration du tableau tm(8)
+        Dim dy(50) As Single                'Déclaration du tableau dy(50)
+        Dim tm(50) As Single                'Déclaration du tableau tm(50)
         Dim penx As Pen                     'Déclaration du stylo penx
         Dim brvs As SolidBrush              'Déclaration de la brosse brvs
         Dim pena As Pen                     'Déclaration du stylo pena
@@ -856,10 +856,17 @@ Gauche_h:
                             End If
                         Loop
                         h_part(i + 1) = h_part(i) + prov2
-                        ' The bottom-up split rounds down instead, one step below the multiple:
-                        ' with pas_h = 5, 37 becomes 30 and 40 becomes 35.
-                        h_part(i + 1) = h_part(i + 1) - pas_h - h_part(i + 1) Mod pas_h
+                        ' The bottom-up split rounds down instead, to the multiple below: with
+                        ' pas_h = 5, 37 becomes 35 and 40 becomes 35.
+                        h_part(i + 1) = pas_h * (Ceiling(h_part(i + 1) / pas_h) - 1)
                         prov2 = h_part(i + 1) - h_part(i)
+                        ' A break rounded down to the foot of the axis or below it would leave
+                        ' the first part no length, which no number of parts can mend: as in the
+                        ' top-down split, one pas_h is taken back.
+                        If h_part(i + 1) <= ini_h Then
+                            prov2 = pas_h + prov2
+                            h_part(i + 1) = h_part(i) + prov2
+                        End If
                         t_finh(i + 1) = t_debh(i) + prov2 * pente
                         r_finh(i + 1) = r_ts_h(t_finh(i + 1), h_part(i + 1))
                         i = i + 1
@@ -872,9 +879,11 @@ Gauche_h:
                             nb_dh = nb_dh + 1
                             GoTo Gauche_h
                         End If
-                        ' The last part is closed on the top point (h_inter, r_h_inter) so the
-                        ' axis meets the horizontal top line.
-                        If i = nb_dh + 1 Then
+                        ' The last part, or an earlier one whose break reached the top, is closed
+                        ' at h_inter on the top line r_h_inter so the axis meets the horizontal
+                        ' top line; nb_dh then counts only the parts made.
+                        If i = nb_dh + 1 Or h_part(i) >= h_inter Then
+                            nb_dh = i - 1
                             r_finh(i) = r_h_inter
                             t_finh(i) = t_debh(i) + (h_inter - h_part(i)) * pente - decalage(i)
                             h_part(i) = h_inter
@@ -964,12 +973,11 @@ Gauche_h:
                     If tm(i) >= lmax Then Exit For
                 Next i
                 ' The full caption is kept if the longest part is at least 1.15 times its
-                ' horizontal extent; otherwise the loop retries with the shorter caption.
-                If tm(i) >= 1.15 * prov Then
-                    Res = Res - 1
-                    If Res < -2 Then Exit Do
-                End If
-                If Res <> 0 Then Exit Do
+                ' horizontal extent; otherwise the loop retries with the shorter caption, and
+                ' after three misses (Res < -2) no caption is drawn.
+                If tm(i) >= 1.15 * prov Then Exit Do
+                Res = Res - 1
+                If Res < -2 Then Exit Do
                 texte = "Enthalpie [kJ/kgas]"
             Loop
             If nb_dh = 0 Then

@@ -12,10 +12,16 @@ Public Class QuitTest
     End Sub
 End Class
 
-''' <summary>Test helper, run as its own process: starts PsychroDiag and presses quitter once the chart shows.</summary>
+''' <summary>
+''' Test helper, run as its own process: starts PsychroDiag and presses quitter once the chart shows;
+''' given an argument, first steps the bounds (RuleTests.StepBounds).
+''' </summary>
 Module QuitChild
-    Sub Main()
-        WhenShown(Of Diagramme)(Sub(f) f.quitter.PerformClick())
+    Sub Main(ByVal args As String())
+        WhenShown(Of Diagramme)(Sub(f)
+                                    If args.Length > 0 Then RuleTests.StepBounds(f)
+                                    f.quitter.PerformClick()
+                                End Sub)
         routine.main()
         ' Reached only when quitter did not end the process.
         Environment.Exit(3)

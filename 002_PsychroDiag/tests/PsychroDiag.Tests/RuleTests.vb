@@ -96,6 +96,40 @@ Public Class RuleTests
     End Sub
 
     <Fact>
+    Public Sub EnthalpyAxis_IsDrawnInJoinedPartsForTheBoundsTheWindowAccepts()
+        ' In a process of its own, so that a drawing that never ends fails the test in a minute.
+        Assert.Equal(0, RunAsProcess("bounds"))
+    End Sub
+
+    ''' <summary>
+    ''' Run by QuitChild on the shipped chart: steps the maximum humidity down from 30 to 10, the
+    ''' maximum temperature up to 65 °C, the minimum up to 0 °C, the humidity up to 13, then with an
+    ''' enthalpy step of 5 to 14. After each drawing the parts of the enthalpy axis follow each other
+    ''' from ini_h up to h_inter. A failure ends the program before quitter.
+    ''' </summary>
+    Friend Shared Sub StepBounds(ByVal d As Diagramme)
+        Dim steps As New List(Of Action)
+        steps.AddRange(Enumerable.Repeat(Of Action)(AddressOf d.rtemp.DownButton, 20))
+        steps.AddRange(Enumerable.Repeat(Of Action)(AddressOf d.dtemp.UpButton, 2))
+        steps.AddRange(Enumerable.Repeat(Of Action)(AddressOf d.gtemp.UpButton, 3))
+        steps.AddRange(Enumerable.Repeat(Of Action)(AddressOf d.rtemp.UpButton, 3))
+        steps.Add(Sub()
+                      d.Button1.PerformClick()
+                      PsychroDiag.My.MyProject.Forms.preferences.p_h.SelectedIndex = 2
+                      d.rtemp.UpButton()
+                  End Sub)
+        For Each stepped In steps
+            stepped()
+            Assert.Equal(ini_h, h_part(0))
+            For k = 0 To nb_dh
+                Assert.True(h_part(k) <= h_part(k + 1))
+            Next
+            Assert.Equal(h_inter, h_part(nb_dh + 1))
+        Next
+        Assert.Equal({0D, 65D, 14D, 5D}, {d.gtemp.Value, d.dtemp.Value, d.rtemp.Value, CDec(pas_h)})
+    End Sub
+
+    <Fact>
     Public Sub AltitudeCleaning_RefusesLettersAndEmptiesTextThatIsNoNumber()
         Diag.Run(Sub(d)
                      d.Altitude.Text = "12a0"
