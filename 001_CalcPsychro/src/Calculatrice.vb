@@ -365,7 +365,7 @@ Public Class Calculatrice
         For compteur2 = 0 To 1
             If txt(compteur2).Text = "" Then
                 reponse = MsgBox(vbCrLf & "Entrez au moins deux données" & vbCrLf, MsgBoxStyle.Exclamation, "Données incomplètes")
-                txt(1).Focus()
+                txt(compteur2).Focus()
                 Exit Sub
             End If
         Next

@@ -38,13 +38,13 @@ debut:
                 For pos = 1 To Len(txt.Text)
                     If Asc(Mid(txt.Text, pos, 1)) = 45 Then
                         valeur = valeur + ""
-                        If pos < Len(txt.Text) Then pos = pos + 1
+                        If pos < Len(txt.Text) Then pos = pos + 1 Else Exit For
                     End If
                     ' The comma is what CSng expects in a comma-decimal culture, since it parses
                     ' with the current culture.
                     If Asc(Mid(txt.Text, pos, 1)) = 46 Then
                         valeur = valeur + ","
-                        If pos < Len(txt.Text) Then pos = pos + 1
+                        If pos < Len(txt.Text) Then pos = pos + 1 Else Exit For
                     End If
                     ok = ((Asc(Mid(txt.Text, pos, 1))) > 42) And ((Asc(Mid(txt.Text, pos, 1))) < 58)
                     If ok = False Then
@@ -57,7 +57,7 @@ debut:
                 For pos = 1 To Len(txt.Text)
                     If Asc(Mid(txt.Text, pos, 1)) = 46 Then
                         valeur = valeur + ","
-                        If pos < Len(txt.Text) Then pos = pos + 1
+                        If pos < Len(txt.Text) Then pos = pos + 1 Else Exit For
                     End If
                     ok = ((Asc(Mid(txt.Text, pos, 1))) > 42) And ((Asc(Mid(txt.Text, pos, 1))) < 58)
                     If ok = False Then

@@ -166,7 +166,7 @@ Module equations
 #End Region
 #Region "ro(ts,th)"
     Public Function ro_ts_th(ByVal h As Double, ByVal t As Double, ByVal th As Double) As Double
-        Return pt(h) / (287.055 * (273.15 + t)) - 0.0000132 * ppv_ts_th(h, t, th) / (273.15 + t)
+        Return pt(h) / (287.055 * (273.15 + t)) - 0.0013168996216921364 * ppv_ts_th(h, t, th) / (273.15 + t)
     End Function
 #End Region
 #Region "th(ts,fi)"
@@ -292,7 +292,8 @@ Module equations
         Dim tf, X, r1, r2 As Double
         Dim i1 As Integer
         ' Climbs from th until the vapour pressure given by fi reaches the one from the ppv_ts_th
-        ' relation. r1 = -1000 keeps the loop going after a step back.
+        ' relation. r1 = -1000 keeps the loop going after a step back. At fi = 100 the two already
+        ' meet at th, and th is returned.
         i1 = 0 : X = 10 : tf = th
         r1 = pvs(tf) * fi / 100
         r2 = pvs(th) - (pt(ht) - pvs(th)) * (tf - th) / (1532.4 - 1.3 * th)
@@ -317,7 +318,8 @@ Module equations
                 End Select
             End If
         Loop
-        tf = tf + X
+        ' The loop stops one finest step past the crossing; subtracting it returns the value below.
+        If X = 0.0001 Then tf = tf - X
         Return tf
     End Function
 #End Region
@@ -364,7 +366,8 @@ Module equations
             End If
         Loop
         ' The loop stops one finest step past the target; subtracting it returns the value below.
-        tf = tf - X
+        ' At fi = 100 the target is met at tR and the loop never runs.
+        If X = 0.0001 Then tf = tf - X
         Return tf
     End Function
 #End Region

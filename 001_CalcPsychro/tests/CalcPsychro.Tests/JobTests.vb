@@ -131,6 +131,10 @@ Public Class JobTests
         Assert.Equal(2453.68, Num(calc.v11), 2)
         Assert.Equal(2537.63, Num(calc.v12), 2)
         Assert.True(calc.clip.Enabled)
+        ' Saturated air: wet bulb 20 °C at 100 % is a dry bulb of 20 °C.
+        calc.NumericUpDown2.Value = 4
+        Calculate("20", "100")
+        Assert.Equal(20, Num(calc.v1), 3)
     End Sub
 
     <Fact>
