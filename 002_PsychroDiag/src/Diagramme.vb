@@ -111,7 +111,7 @@ Partial Public Class Diagramme
         fond.Width = Me.Width : fond.Height = Me.Height
 
         If Not charge And Me.WindowState <> FormWindowState.Minimized Then
-            trace.diag_ah(fond, Nothing, gtemp.Value, dtemp.Value, rtemp.Value, altit_def)
+            trace.diag_ah(fond, Nothing, gtemp.Value, dtemp.Value, rtemp.Value, Val(Altitude.Text))
         End If
     End Sub
 
@@ -127,7 +127,7 @@ Partial Public Class Diagramme
             ' accepted is 30, e.g. -15 to 15. Restoring from Tag raises ValueChanged again; the
             ' restored value passes this test, so the chart is redrawn with the previous bounds.
             If dtemp.Value - gtemp.Value > 25 Then
-                trace.diag_ah(fond, Nothing, gtemp.Value, dtemp.Value, rtemp.Value, altit_def)
+                trace.diag_ah(fond, Nothing, gtemp.Value, dtemp.Value, rtemp.Value, Val(Altitude.Text))
             Else
                 gtemp.Value = gtemp.Tag 'récupère la valeur dans "Tag"
             End If
@@ -138,7 +138,7 @@ Partial Public Class Diagramme
     Private Sub dtemp_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtemp.ValueChanged
         If Not charge Then
             If dtemp.Value - gtemp.Value > 25 Then
-                trace.diag_ah(fond, Nothing, gtemp.Value, dtemp.Value, rtemp.Value, altit_def)
+                trace.diag_ah(fond, Nothing, gtemp.Value, dtemp.Value, rtemp.Value, Val(Altitude.Text))
             Else
                 dtemp.Value = dtemp.Tag
             End If
@@ -151,7 +151,7 @@ Partial Public Class Diagramme
             ' The control allows 5 to 40, but only 10 to 40 is accepted here; 5 to 9 falls back to
             ' the value in Tag.
             If rtemp.Value > 9 And rtemp.Value < 41 Then
-                trace.diag_ah(fond, Nothing, gtemp.Value, dtemp.Value, rtemp.Value, altit_def)
+                trace.diag_ah(fond, Nothing, gtemp.Value, dtemp.Value, rtemp.Value, Val(Altitude.Text))
             Else
                 rtemp.Value = rtemp.Tag
             End If
@@ -177,10 +177,10 @@ Partial Public Class Diagramme
             End If
             ' Altitudes above 3000 m, and text that Val reads as 0, are reset to 0 m before the
             ' chart is redrawn.
-            If CSng(Altitude.Text) > 3000 Or Val(Altitude.Text) = 0 Then
+            If Val(Altitude.Text) > 3000 Or Val(Altitude.Text) = 0 Then
                 Altitude.Text = "0"
             End If
-            trace.diag_ah(fond, Nothing, gtemp.Value, dtemp.Value, rtemp.Value, CSng(Altitude.Text))
+            trace.diag_ah(fond, Nothing, gtemp.Value, dtemp.Value, rtemp.Value, Val(Altitude.Text))
         End If
     End Sub
 
@@ -251,7 +251,7 @@ Partial Public Class Diagramme
                 c = (ymax - ym_diag(1)) / fy
                 ' Setting the three Values goes through their ValueChanged handlers, which check
                 ' the bounds and redraw.
-                If ((f - b) > 20 And c > 9) Then
+                If ((f - b) > 25 And c > 9) Then
                     gtemp.Value = b
                     dtemp.Value = f
                     rtemp.Value = c
@@ -277,7 +277,7 @@ Partial Public Class Diagramme
         tmouse = (e.X - xini + (fx * gtemp.Value)) / fx
         ' Absolute humidity in g of water per kg of dry air.
         rmouse = (ymax - e.Y) / fy
-        k = hr_ts_r(CSng(Altitude.Text), tmouse, rmouse)
+        k = hr_ts_r(Val(Altitude.Text), tmouse, rmouse)
         d = h_ts_r(tmouse, rmouse)
         If Panel2.Visible = True And Not zoom_diag Then
             ' Readings are shown only while k is at most 300.2 and the humidity is not negative;
@@ -288,11 +288,11 @@ Partial Public Class Diagramme
                 val1.Text = " Humidité relative : " + Math.Round(CDbl(k), 1).ToString + " %"
                 val2.Text = " Enthalpie spécifique : " + arrondi(d).ToString + " kJ/kgas"
                 val3.Text = " Humidité absolue : " + arrondi(rmouse).ToString + " geau/kgas"
-                val4.Text = " Température humide : " + arrondi(th_ts_fi(CSng(Altitude.Text), tmouse, k)).ToString + " °C"
+                val4.Text = " Température humide : " + arrondi(th_ts_fi(Val(Altitude.Text), tmouse, k)).ToString + " °C"
                 val5.Text = " Température de rosée : " + arrondi(tr_ts_fi(tmouse, k)).ToString + " °C"
-                val6.Text = " Volume massique : " & Math.Round(vm_ts_fi(CSng(Altitude.Text), tmouse, k), 3) & " m3/kgas"
+                val6.Text = " Volume massique : " & Math.Round(vm_ts_fi(Val(Altitude.Text), tmouse, k), 3) & " m3/kgas"
                 val7.Text = " Pression de vapeur saturante : " & Math.Round(pvs(tmouse), 1) & " Pa"
-                val8.Text = " Pression partielle de vapeur : " & Math.Round(ppv_r(CSng(Altitude.Text), rmouse), 1) & " Pa"
+                val8.Text = " Pression partielle de vapeur : " & Math.Round(ppv_r(Val(Altitude.Text), rmouse), 1) & " Pa"
             Else
                 fond.Cursor = Cursors.Default
                 val0.Text = ""
@@ -310,11 +310,12 @@ Partial Public Class Diagramme
         ' The selection rectangle is drawn only after the first corner is set, and only while the
         ' cursor is below and to the right of it.
         If e.X > xm_diag(1) And e.Y > ym_diag(1) And bouton_diag = 1 And zoom_diag Then
+            Dim cadre As Graphics = Graphics.FromHwnd(fond.Handle)
             If rmouse > rtemp.Value Then rmouse = rtemp.Value
             If rmouse < 0 Then rmouse = 0
             If tmouse < gtemp.Value Then
                 xm_diag(1) = xini
-                ControlPaint.DrawFocusRectangle(Graphics.FromHwnd(fond.Handle), lprect)
+                ControlPaint.DrawFocusRectangle(cadre, lprect)
             End If
             If tmouse > dtemp.Value Then
                 tmouse = dtemp.Value
@@ -322,18 +323,19 @@ Partial Public Class Diagramme
                 ' Moves the cursor back to 50 px left of the x of dtemp, xini + fx * (dtemp -
                 ' gtemp).
                 Dim b As System.Drawing.Point = New System.Drawing.Point(xini + (fx * (dtemp.Value - gtemp.Value)) - 50, e.Y)
-                Cursor.Position = b
+                Cursor.Position = fond.PointToScreen(b)
             End If
 
             lprect.X = xm_diag(1)
             lprect.Y = ym_diag(1)
             lprect.Width = e.X - xm_diag(1)
             lprect.Height = e.Y - ym_diag(1)
-            ControlPaint.DrawFocusRectangle(Graphics.FromHwnd(fond.Handle), lprect)
+            ControlPaint.DrawFocusRectangle(cadre, lprect)
             ' Refresh repaints the chart and wipes the previous rectangle; the next call draws the
             ' current one on top.
             fond.Refresh()
-            ControlPaint.DrawFocusRectangle(Graphics.FromHwnd(fond.Handle), lprect)
+            ControlPaint.DrawFocusRectangle(cadre, lprect)
+            cadre.Dispose()
         End If
     End Sub
 
@@ -351,7 +353,7 @@ Partial Public Class Diagramme
         dtemp.Value = t_max_diag
         rtemp.Value = r_max_diag
 
-        trace.diag_ah(fond, Nothing, gtemp.Value, dtemp.Value, rtemp.Value, altit_def)
+        trace.diag_ah(fond, Nothing, gtemp.Value, dtemp.Value, rtemp.Value, Val(Altitude.Text))
     End Sub
 
     Private Sub zoom_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles zoom.Click
@@ -441,7 +443,7 @@ Partial Public Class Diagramme
     Private Sub Prt_diag_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles Prt_diag.PrintPage
         ' Passing Nothing for the control and the page Graphics makes the same routine draw on the
         ' printed page.
-        trace.diag_ah(Nothing, e.Graphics, gtemp.Value, dtemp.Value, rtemp.Value, altit_def)
+        trace.diag_ah(Nothing, e.Graphics, gtemp.Value, dtemp.Value, rtemp.Value, Val(Altitude.Text))
     End Sub
 
     Private Sub LinkLabel1_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles LinkLabel1.MouseLeave

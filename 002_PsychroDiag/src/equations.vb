@@ -32,7 +32,7 @@ Module equations
 
     End Function
     Function ro_ts_th(ByVal h As Single, ByVal t As Single, ByVal th As Single) As Single
-        Return (pt(h) / (287.055 * (273.15 + t))) - (0.0000132 * ppv_ts_th(h, t, th)) / (273.15 + t)
+        Return (pt(h) / (287.055 * (273.15 + t))) - (0.0013168996216921364 * ppv_ts_th(h, t, th)) / (273.15 + t)
 
     End Function
     ' densité de l'air égalisé en % en fonction de la concentration
@@ -360,8 +360,9 @@ Module equations
             End If
         Loop
 
-        ' The result lies up to 0.002 above the first crossing.
-        a = a + pas
+        ' The loop stops one finest step past the crossing; subtracting it returns the value below.
+        ' At fi = 100 the two pressures already meet at th and the loop never runs.
+        If i0 = 4 Then a = a - pas
 
         ts_th_fi = a
 
@@ -421,7 +422,8 @@ Module equations
         Loop
 
         ' Steps back to the last point below the crossing, so the result is within 0.001 under it.
-        a = a - pas
+        ' At fi = 100 the target is met at tr and the loop never runs.
+        If i0 = 4 Then a = a - pas
         ts_tr_fi = a
 
     End Function

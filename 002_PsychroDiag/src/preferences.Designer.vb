@@ -838,7 +838,7 @@ Partial Class preferences
         '
         'preferences
         '
-        Me.AcceptButton = Me.Quitter
+        Me.CancelButton = Me.Quitter
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.SystemColors.Control

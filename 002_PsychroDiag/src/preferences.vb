@@ -290,7 +290,7 @@ Public Class preferences
             If check_val Then
                 ' A line colour change redraws only when that family is shown; the background
                 ' caller passes True so it always redraws.
-                diag_ah(Diagramme.fond, Nothing, g_temp.Value, d_temp.Value, r_temp.Value, alt_def.Text)
+                diag_ah(Diagramme.fond, Nothing, g_temp.Value, d_temp.Value, r_temp.Value, Val(alt_def.Text))
             End If
         End If
     End Sub
@@ -313,8 +313,9 @@ Public Class preferences
             couleur_fond.BackColor = Color.FromArgb(-1)
             color_fond = couleur_fond.BackColor
             ' bornes
-            g_temp.Value = -15
+            ' The maximum goes first: with it at 55 the minimum of -15 always keeps the 25 °C span.
             d_temp.Value = 55
+            g_temp.Value = -15
             r_temp.Value = 30
 
             ' Isothermes de bulbe sec 
@@ -384,22 +385,22 @@ Public Class preferences
             couleur_pvs.BackColor = Color.FromArgb(-16777216)
             color_pvs = couleur_pvs.BackColor
             ' rafraichissement diagramme
-            diag_ah(Diagramme.fond, Nothing, g_temp.Value, d_temp.Value, r_temp.Value, alt_def.Text)
+            diag_ah(Diagramme.fond, Nothing, g_temp.Value, d_temp.Value, r_temp.Value, Val(alt_def.Text))
         End If
     End Sub
 
     Private Sub alt_def_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles alt_def.TextChanged
         ' Above 3000 m the text is reset to altit_def, which raises TextChanged again for the
         ' restored value; MaxLength 4 caps entry at four characters.
-        If CType(alt_def.Text, Single) > 3000 Then
+        If Val(alt_def.Text) > 3000 Then
             response = MsgBox(vbCrLf + "Altitude hors limites" + vbCrLf, MsgBoxStyle.Exclamation, "Minimum : 0 mètre ;  Maximum : 3000 mètres")
             alt_def.Text = altit_def
             alt_def.Focus()
         Else
             ' pt turns the altitude into a pressure, shown rounded to 0.1 Pa.
-            alt_p.Text = Math.Round(pt(CType(alt_def.Text, Single)), 1) & " Pa"
+            alt_p.Text = Math.Round(pt(Val(alt_def.Text)), 1) & " Pa"
             If charge = False Then
-                diag_ah(Diagramme.fond, Nothing, g_temp.Value, d_temp.Value, r_temp.Value, alt_def.Text)
+                diag_ah(Diagramme.fond, Nothing, g_temp.Value, d_temp.Value, r_temp.Value, Val(alt_def.Text))
             End If
         End If
     End Sub
@@ -421,7 +422,7 @@ Public Class preferences
                 pas_ts = 10
         End Select
         If charge = False Then
-            diag_ah(Diagramme.fond, Nothing, g_temp.Value, d_temp.Value, r_temp.Value, alt_def.Text)
+            diag_ah(Diagramme.fond, Nothing, g_temp.Value, d_temp.Value, r_temp.Value, Val(alt_def.Text))
         End If
     End Sub
 
@@ -439,7 +440,7 @@ Public Class preferences
                 pas_r = 5
         End Select
         If charge = False Then
-            diag_ah(Diagramme.fond, Nothing, g_temp.Value, d_temp.Value, r_temp.Value, alt_def.Text)
+            diag_ah(Diagramme.fond, Nothing, g_temp.Value, d_temp.Value, r_temp.Value, Val(alt_def.Text))
         End If
     End Sub
 
@@ -457,7 +458,7 @@ Public Class preferences
                 pas_h = 10
         End Select
         If charge = False Then
-            diag_ah(Diagramme.fond, Nothing, g_temp.Value, d_temp.Value, r_temp.Value, alt_def.Text)
+            diag_ah(Diagramme.fond, Nothing, g_temp.Value, d_temp.Value, r_temp.Value, Val(alt_def.Text))
         End If
     End Sub
 
@@ -475,7 +476,7 @@ Public Class preferences
                 pas_th = 10
         End Select
         If charge = False Then
-            diag_ah(Diagramme.fond, Nothing, g_temp.Value, d_temp.Value, r_temp.Value, alt_def.Text)
+            diag_ah(Diagramme.fond, Nothing, g_temp.Value, d_temp.Value, r_temp.Value, Val(alt_def.Text))
         End If
     End Sub
 
@@ -491,7 +492,7 @@ Public Class preferences
                 pas_hr = 20
         End Select
         If charge = False Then
-            diag_ah(Diagramme.fond, Nothing, g_temp.Value, d_temp.Value, r_temp.Value, alt_def.Text)
+            diag_ah(Diagramme.fond, Nothing, g_temp.Value, d_temp.Value, r_temp.Value, Val(alt_def.Text))
         End If
     End Sub
 
@@ -552,7 +553,7 @@ Public Class preferences
 
     Private Sub check_param(ByVal ctr As CheckBox, ByRef param As Boolean)
         param = ctr.Checked
-        If charge = False Then diag_ah(Diagramme.fond, Nothing, g_temp.Value, d_temp.Value, r_temp.Value, alt_def.Text)
+        If charge = False Then diag_ah(Diagramme.fond, Nothing, g_temp.Value, d_temp.Value, r_temp.Value, Val(alt_def.Text))
     End Sub
 
 
@@ -564,7 +565,7 @@ Public Class preferences
         param = ctr.SelectedIndex
         aperçu.Refresh()
         If charge = False Then
-            diag_ah(Diagramme.fond, Nothing, g_temp.Value, d_temp.Value, r_temp.Value, alt_def.Text)
+            diag_ah(Diagramme.fond, Nothing, g_temp.Value, d_temp.Value, r_temp.Value, Val(alt_def.Text))
         End If
     End Sub
 
@@ -576,7 +577,7 @@ Public Class preferences
         ' The value kept becomes the new Tag and t_min_diag.
         If d_temp.Value - g_temp.Value > 25 Then
             If Not charge Then
-                diag_ah(Diagramme.fond, Nothing, g_temp.Value, d_temp.Value, r_temp.Value, alt_def.Text)
+                diag_ah(Diagramme.fond, Nothing, g_temp.Value, d_temp.Value, r_temp.Value, Val(alt_def.Text))
             End If
         Else : g_temp.Value = g_temp.Tag
         End If
@@ -591,7 +592,7 @@ Public Class preferences
         If charge Then Exit Sub
         If d_temp.Value - g_temp.Value > 25 Then
             If charge = False Then
-                diag_ah(Diagramme.fond, Nothing, g_temp.Value, d_temp.Value, r_temp.Value, alt_def.Text)
+                diag_ah(Diagramme.fond, Nothing, g_temp.Value, d_temp.Value, r_temp.Value, Val(alt_def.Text))
             End If
         Else : d_temp.Value = d_temp.Tag
         End If
@@ -606,7 +607,7 @@ Public Class preferences
         ' anything outside reverts to the value in Tag.
         If r_temp.Value > 9 And r_temp.Value < 41 Then
             If charge = False Then
-                diag_ah(Diagramme.fond, Nothing, g_temp.Value, d_temp.Value, r_temp.Value, alt_def.Text)
+                diag_ah(Diagramme.fond, Nothing, g_temp.Value, d_temp.Value, r_temp.Value, Val(alt_def.Text))
             End If
         Else
             r_temp.Value = r_temp.Tag
@@ -623,7 +624,7 @@ Public Class preferences
         coeff_h_2 = 2.49
         coeff_h_3 = 0.00196
         If charge = False Then
-            diag_ah(Diagramme.fond, Nothing, g_temp.Value, d_temp.Value, r_temp.Value, alt_def.Text)
+            diag_ah(Diagramme.fond, Nothing, g_temp.Value, d_temp.Value, r_temp.Value, Val(alt_def.Text))
         End If
     End Sub
 
@@ -634,7 +635,7 @@ Public Class preferences
         coeff_h_2 = 2.498
         coeff_h_3 = 0.00188
         If charge = False Then
-            diag_ah(Diagramme.fond, Nothing, g_temp.Value, d_temp.Value, r_temp.Value, alt_def.Text)
+            diag_ah(Diagramme.fond, Nothing, g_temp.Value, d_temp.Value, r_temp.Value, Val(alt_def.Text))
         End If
     End Sub
 
@@ -645,7 +646,7 @@ Public Class preferences
         coeff_h_2 = 2.501
         coeff_h_3 = 0.001805
         If charge = False Then
-            diag_ah(Diagramme.fond, Nothing, g_temp.Value, d_temp.Value, r_temp.Value, alt_def.Text)
+            diag_ah(Diagramme.fond, Nothing, g_temp.Value, d_temp.Value, r_temp.Value, Val(alt_def.Text))
         End If
     End Sub
 
@@ -740,7 +741,7 @@ Public Class preferences
                 pas_v = 0.05
         End Select
         If charge = False Then
-            diag_ah(Diagramme.fond, Nothing, g_temp.Value, d_temp.Value, r_temp.Value, alt_def.Text)
+            diag_ah(Diagramme.fond, Nothing, g_temp.Value, d_temp.Value, r_temp.Value, Val(alt_def.Text))
         End If
     End Sub
 

@@ -262,16 +262,16 @@ L0:
             If Asc(Mid(CType(txt, System.Windows.Forms.TextBox).Text, i, 1)) = 45 Then
                 lsterr_lu += ""
 
-                ' The index is advanced only if another character follows, so the checks below
-                ' never read past the end of the text.
-                If i < Len(CType(txt, System.Windows.Forms.TextBox).Text) Then i = i + 1
+                ' The index is advanced only if another character follows; a last '-' or '.'
+                ' ends the scan, so the checks below never read past the end of the text.
+                If i < Len(CType(txt, System.Windows.Forms.TextBox).Text) Then i = i + 1 Else Exit For
             End If
 
 
             If Asc(Mid(CType(txt, System.Windows.Forms.TextBox).Text, i, 1)) = 46 Then
                 lsterr_lu += ","
 
-                If i < Len(CType(txt, System.Windows.Forms.TextBox).Text) Then i = i + 1
+                If i < Len(CType(txt, System.Windows.Forms.TextBox).Text) Then i = i + 1 Else Exit For
             End If
 
             number_ns = (Asc(Mid(CType(txt, System.Windows.Forms.TextBox).Text, i, 1)) > 42) And (Asc(Mid(CType(txt, System.Windows.Forms.TextBox).Text, i, 1)) < 58)
@@ -414,20 +414,20 @@ L1:
 
         ' This is the fractional part of valeur*10 scaled to 0..100. Int floors, so negative
         ' values round the same way. For example, -1.23 gives -13, a fraction of 0.7 and a result
-        ' of -1.2.
+        ' of -1.25.
         toto = valeur * 10 - Int(valeur * 10)
         toto = toto * 100
 
         ' The result is the nearest multiple of 0.05. For example, 2.34 gives a fraction of 40, so
-        ' 50 and 2.3 + 0.05 = 2.35. Likewise 2.37 gives 70, so 100 and 2.4. Select Case takes the
-        ' first matching range.
+        ' 50 and 2.3 + 0.05 = 2.35. Likewise 2.37 gives 70, so 50 and 2.35, and 2.38 gives 80, so
+        ' 100 and 2.4. Select Case takes the first matching range.
         Select Case toto
 
-            Case 0 To 33.33333
+            Case 0 To 25
                 toto = 0
-            Case 33.33331 To 66.6666
+            Case 25 To 75
                 toto = 50
-            Case 66.66661 To 100
+            Case 75 To 100
                 toto = 100
             Case Else
         End Select

@@ -646,6 +646,7 @@ Module trace
                 ' line appears.
                 x_r_n = Math.Round(x_r_n, 2)           '	Arrondi décompte
             Loop
+            pens.Dispose()
         End If
 
         '----------------------------------------

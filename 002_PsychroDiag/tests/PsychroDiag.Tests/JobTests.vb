@@ -107,6 +107,12 @@ Public Class JobTests
                      Raise(d.Altitude, "OnKeyDown", New KeyEventArgs(Keys.Enter))
                      Assert.Equal("1501", d.Altitude.Text)
                      Assert.NotSame(before, d.fond.Image)
+                     Dim entered = Colours(d.fond.Image)
+                     d.gtemp.Value = -10
+                     d.gtemp.Value = -15
+                     Assert.Equal(entered, Colours(d.fond.Image))
+                     d.Altitude.Text = "1.2.3 m"
+                     Assert.Equal(2, Boxes(Sub() Raise(d.Altitude, "OnKeyDown", New KeyEventArgs(Keys.Enter))).Count)
                      d.Altitude.Text = "3500"
                      Raise(d.Altitude, "OnKeyDown", New KeyEventArgs(Keys.Enter))
                      Assert.Equal("0", d.Altitude.Text)
@@ -120,6 +126,7 @@ Public Class JobTests
                      ' 20 °C and 7.2576 g/kgas at sea level is 50 %: pvs = 2337.37 Pa, ppv = 1168.68 Pa,
                      ' h = 20 + 7.2576·(2.49 + 0.0392) = 38.36, tr = 9.27 °C, th = 13.80 °C.
                      Dim p = At(d, 20, 7.2576)
+                     d.Altitude.Text = ""
                      Raise(d.fond, "OnMouseMove", Mouse(p))
                      Dim t = (p.X - xini) / fx + d.gtemp.Value
                      Assert.Equal(" Température sèche : " & arrondi(t) & " °C", d.val0.Text)
@@ -164,6 +171,10 @@ Public Class JobTests
                      Raise(d.fond, "OnMouseDown", Mouse(At(d, 0, 20), MouseButtons.Right))
                      Assert.True(d.Panel1.Visible)
                      Assert.False(zoom_diag)
+                     d.zoom.PerformClick()
+                     Raise(d.fond, "OnMouseDown", Mouse(At(d, -12.4F, 12.6F), MouseButtons.Left))
+                     Raise(d.fond, "OnMouseDown", Mouse(At(d, 17, 2), MouseButtons.Left))
+                     Assert.Equal({-15D, 55D, 30D}, {d.gtemp.Value, d.dtemp.Value, d.rtemp.Value})
                      d.zoom.PerformClick()
                      Raise(d.fond, "OnMouseDown", Mouse(At(d, 2.2F, 25.3F), MouseButtons.Left))
                      Raise(d.fond, "OnMouseDown", Mouse(At(d, 41.6F, 2), MouseButtons.Left))
@@ -242,6 +253,8 @@ Public Class JobTests
                      Assert.Equal({"Minimum : 0 mètre ;  Maximum : 3000 mètres: Altitude hors limites"},
                                   Boxes(Sub() p.alt_def.Text = "3500"))
                      Assert.Equal("0", p.alt_def.Text)
+                     p.alt_def.Text = ""
+                     Assert.Equal(101325.26, Double.Parse(p.alt_p.Text.Replace(" Pa", "")), 0)
                      p.r_temp.Value = 20
                      Assert.Equal(20, r_max_diag)
 
@@ -277,9 +290,11 @@ Public Class JobTests
                          Assert.Equal({"PARAMETRES SAUVEGARDES: Le fichier préférences a été mis à jour."}, Boxes(Sub() p.appliquer.PerformClick()))
                          Assert.Single(Boxes(Sub() p.Restaurer.PerformClick(), DialogResult.No))
                          Assert.Equal({20S, -10S}, {pas_hr, t_min_diag})
+                         p.g_temp.Value = -35
+                         p.d_temp.Value = 0
                          Boxes(Sub() p.Restaurer.PerformClick(), DialogResult.Yes)
                          Assert.Equal(10, pas_hr)
-                         Assert.Equal(-15, t_min_diag)
+                         Assert.Equal({-15S, 55S}, {t_min_diag, t_max_diag})
                          Assert.Equal("10 %", p.p_hr.Text)
                          p.Quitter.PerformClick()
                          Assert.True(p.IsDisposed)

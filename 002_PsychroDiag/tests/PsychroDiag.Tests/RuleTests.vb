@@ -161,8 +161,8 @@ Public Class RuleTests
     <Fact>
     Public Sub Arrondi_RoundsToTheNearestHalfTenth()
         Assert.Equal(2.35, arrondi(2.34), 4)
-        Assert.Equal(2.4, arrondi(2.37), 4)
+        Assert.Equal(2.4, arrondi(2.38), 4)
         Assert.Equal(2.3, arrondi(2.31), 4)
-        Assert.Equal(-1.2, arrondi(-1.23), 4)
+        Assert.Equal(-1.25, arrondi(-1.23), 4)
     End Sub
 End Class
