@@ -240,45 +240,45 @@ Module routine
 
     Public Sub lstfocus(ByVal txt As System.Windows.Forms.TextBox, ByVal ndec As Integer)
 
-L0:
-        ' Any error, such as CSng failing on "1,2,3", jumps to L1. There the text is cleared, so
-        ' after Resume L0 the loop finds nothing and the field stays empty.
-        On Error GoTo L1
+debut:
+        ' Any error, such as CSng failing on "1,2,3", jumps to err. There the text is cleared, so
+        ' after Resume debut the loop finds nothing and the field stays empty.
+        On Error GoTo err
         Static i As Integer
-        Static lsterr_lu As String
-        Static number_ns As Boolean
+        Static valeur As String
+        Static ok As Boolean
         Static isinteg As Boolean
 
         ' These are Static, so they are reset on every entry, including the restart through Resume
-        ' L0.
-        lsterr_lu = ""
+        ' debut.
+        valeur = ""
         isinteg = False
 
         ' A '-' adds nothing to the result and a '.' is copied as ','. Each skips to the next
         ' character, which is then checked as well. Codes 43 to 57 pass, which covers '+', ',',
         ' '-', '.', '/' and the digits.
-        For i = 1 To Len(CType(txt, System.Windows.Forms.TextBox).Text)
+        For i = 1 To Len(txt.Text)
 
-            If Asc(Mid(CType(txt, System.Windows.Forms.TextBox).Text, i, 1)) = 45 Then
-                lsterr_lu += ""
+            If Asc(Mid(txt.Text, i, 1)) = 45 Then
+                valeur += ""
 
                 ' The index is advanced only if another character follows; a last '-' or '.'
                 ' ends the scan, so the checks below never read past the end of the text.
-                If i < Len(CType(txt, System.Windows.Forms.TextBox).Text) Then i = i + 1 Else Exit For
+                If i < Len(txt.Text) Then i = i + 1 Else Exit For
             End If
 
 
-            If Asc(Mid(CType(txt, System.Windows.Forms.TextBox).Text, i, 1)) = 46 Then
-                lsterr_lu += ","
+            If Asc(Mid(txt.Text, i, 1)) = 46 Then
+                valeur += ","
 
-                If i < Len(CType(txt, System.Windows.Forms.TextBox).Text) Then i = i + 1 Else Exit For
+                If i < Len(txt.Text) Then i = i + 1 Else Exit For
             End If
 
-            number_ns = (Asc(Mid(CType(txt, System.Windows.Forms.TextBox).Text, i, 1)) > 42) And (Asc(Mid(CType(txt, System.Windows.Forms.TextBox).Text, i, 1)) < 58)
+            ok = (Asc(Mid(txt.Text, i, 1)) > 42) And (Asc(Mid(txt.Text, i, 1)) < 58)
 
-            If Not number_ns Then
+            If Not ok Then
 
-                lsterr_lu += ""
+                valeur += ""
                 isinteg = False
 
                 response = MsgBox(vbNewLine & _
@@ -287,27 +287,27 @@ L0:
                 MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Donnée erronée")
                 txt.Focus()
             Else
-                lsterr_lu += Mid(txt.Text, i, 1)
+                valeur += Mid(txt.Text, i, 1)
 
                 isinteg = True
 
             End If
         Next i
-        If lsterr_lu <> "" Then
-            CType(txt, System.Windows.Forms.TextBox).Text = lsterr_lu
+        If valeur <> "" Then
+            txt.Text = valeur
             If isinteg = True Then
                 ' The rounded value is written back through the current culture. For example,
                 ' "3.14159" with ndec = 2 becomes "3,14159", then 3.14, and is shown as "3,14".
-                CType(txt, System.Windows.Forms.TextBox).Text = Math.Round(CSng(lsterr_lu), ndec)
+                txt.Text = Math.Round(CSng(valeur), ndec)
             End If
         Else
-            CType(txt, System.Windows.Forms.TextBox).Text = ""
+            txt.Text = ""
 
         End If
 
         Exit Sub
 
-L1:
+err:
 
         isinteg = True
 
@@ -319,14 +319,14 @@ L1:
 
         txt.Focus()
 
-        Resume L0
+        Resume debut
 
     End Sub
 
     Public Sub LoadCustomCursors()
 
         Dim projectName As String = _
-        [Assembly].GetExecutingAssembly.GetName().Name.ToString()
+        [Assembly].GetExecutingAssembly.GetName().Name
 
         ' The manifest name is the assembly name, a dot, then "zoom.ico", so the icon must be an
         ' embedded resource at the project root.
@@ -410,28 +410,28 @@ L1:
     ''' </summary>
     Public Function arrondi(ByVal valeur As Single) As Single
 
-        Dim toto As Single
+        Dim fraction As Single
 
         ' This is the fractional part of valeur*10 scaled to 0..100. Int floors, so negative
         ' values round the same way. For example, -1.23 gives -13, a fraction of 0.7 and a result
         ' of -1.25.
-        toto = valeur * 10 - Int(valeur * 10)
-        toto = toto * 100
+        fraction = valeur * 10 - Int(valeur * 10)
+        fraction = fraction * 100
 
         ' The result is the nearest multiple of 0.05. For example, 2.34 gives a fraction of 40, so
         ' 50 and 2.3 + 0.05 = 2.35. Likewise 2.37 gives 70, so 50 and 2.35, and 2.38 gives 80, so
         ' 100 and 2.4. Select Case takes the first matching range.
-        Select Case toto
+        Select Case fraction
 
             Case 0 To 25
-                toto = 0
+                fraction = 0
             Case 25 To 75
-                toto = 50
+                fraction = 50
             Case 75 To 100
-                toto = 100
+                fraction = 100
             Case Else
         End Select
-        arrondi = (Int(valeur * 10) / 10) + (toto / 1000)
+        arrondi = (Int(valeur * 10) / 10) + (fraction / 1000)
 
     End Function
 
