@@ -10,7 +10,7 @@ Public Class preferences
     ''' Nothing is undone: the handlers write the shared settings as the user edits, so leaving
     ''' keeps them for this session and only skips writing the INI file.
     ''' </summary>
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Quitter.Click
+    Private Sub Quitter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Quitter.Click
         ' Quitter sans sauver
         Me.Close()
         Me.Dispose()
@@ -50,7 +50,6 @@ Public Class preferences
         d_temp.Tag = d_temp.Value
         r_temp.Value = r_max_diag
         r_temp.Tag = r_temp.Value
-        Dim pas As Single
         '
         ' charge valeurs isothermes
         Check_ts.Checked = opt_diag(0)
@@ -71,8 +70,7 @@ Public Class preferences
         '
         'charge valeurs isohydres
         Check_r.Checked = opt_diag(1)
-        pas = pas_r
-        Select Case pas
+        Select Case pas_r
             Case 0.5 :
                 p_r.SelectedIndex = 0
             Case 1 :
@@ -116,10 +114,8 @@ Public Class preferences
         type_th.SelectedIndex = type_line_th
         '
         ' charge valeur isohygres
-        Dim pashr As Short
         Check_hr.Checked = opt_diag(4)
-        pashr = pas_hr
-        Select Case pashr
+        Select Case pas_hr
             Case 5
                 p_hr.SelectedIndex = 0
             Case 10
@@ -132,9 +128,7 @@ Public Class preferences
         '
         ' charge valeur isochores
         Check_v.Checked = opt_diag(5)
-        Dim pasv As Single
-        pasv = pas_v
-        Select Case pasv
+        Select Case pas_v
             Case 0.005
                 p_v.SelectedIndex = 0
             Case 0.01
@@ -719,7 +713,7 @@ Public Class preferences
             Print(filenumber, "Couleur pvs =" & color_pvs.ToArgb)
             FileClose(filenumber)
             response = MsgBox(vbCrLf + "Le fichier préférences a été mis à jour." + vbCrLf, MsgBoxStyle.Information, "PARAMETRES SAUVEGARDES")
-        Catch generate As System.IO.IOException
+        Catch exc As System.IO.IOException
             response = MsgBox(vbCrLf + "FICHIER PsychroDiag.ini introuvable" + vbCrLf + "Réinstallez Psychrodiag", MsgBoxStyle.Critical, _
                             "ERREUR DE LECTURE DE FICHIER INI")
         End Try
