@@ -206,9 +206,9 @@ Partial Public Class Diagramme
         End If
     End Sub
 
-    Dim b As Integer
-    Dim c As Integer
-    Dim d As Single
+    Dim t_min_zoom As Integer
+    Dim r_max_zoom As Integer
+    Dim hmouse As Single
 
     Private Sub fond_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles fond.MouseDown
         If zoom_diag Then
@@ -238,23 +238,23 @@ Partial Public Class Diagramme
                 ' Pixel to temperature: t = (x - xini) / fx + gtemp. E.g. xini = 50, fx = 10,
                 ' gtemp = -15, x = 300 gives 10 °C. Subtracting Mod 5 moves the value toward zero
                 ' to a multiple of 5: -12 becomes -10.
-                b = ((xm_diag(1) - xini) + (fx * gtemp.Value)) / fx
-                If (b Mod 5 <> 0) Then
-                    b = b - (b Mod 5)
+                t_min_zoom = ((xm_diag(1) - xini) + (fx * gtemp.Value)) / fx
+                If (t_min_zoom Mod 5 <> 0) Then
+                    t_min_zoom = t_min_zoom - (t_min_zoom Mod 5)
                 End If
-                f = ((xm_diag(2) - xini) + (fx * gtemp.Value)) / fx
-                If (f Mod 5 <> 0) Then
-                    f = f - (f Mod 5)
+                t_max_zoom = ((xm_diag(2) - xini) + (fx * gtemp.Value)) / fx
+                If (t_max_zoom Mod 5 <> 0) Then
+                    t_max_zoom = t_max_zoom - (t_max_zoom Mod 5)
                 End If
                 ' Screen y grows downward, so absolute humidity is read from ymax upward. Only the
                 ' first corner sets the humidity limit.
-                c = (ymax - ym_diag(1)) / fy
+                r_max_zoom = (ymax - ym_diag(1)) / fy
                 ' Setting the three Values goes through their ValueChanged handlers, which check
                 ' the bounds and redraw.
-                If ((f - b) > 25 And c > 9) Then
-                    gtemp.Value = b
-                    dtemp.Value = f
-                    rtemp.Value = c
+                If ((t_max_zoom - t_min_zoom) > 25 And r_max_zoom > 9) Then
+                    gtemp.Value = t_min_zoom
+                    dtemp.Value = t_max_zoom
+                    rtemp.Value = r_max_zoom
                 Else
                     fond.Refresh()
                 End If
@@ -269,28 +269,28 @@ Partial Public Class Diagramme
     End Sub
 
     'curseur
-    Dim f As Integer
-    Dim k As Single
+    Dim t_max_zoom As Integer
+    Dim hrmouse As Single
 
     Private Sub fond_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles fond.MouseMove
         'pour être plus rapide
         tmouse = (e.X - xini + (fx * gtemp.Value)) / fx
         ' Absolute humidity in g of water per kg of dry air.
         rmouse = (ymax - e.Y) / fy
-        k = hr_ts_r(Val(Altitude.Text), tmouse, rmouse)
-        d = h_ts_r(tmouse, rmouse)
+        hrmouse = hr_ts_r(Val(Altitude.Text), tmouse, rmouse)
+        hmouse = h_ts_r(tmouse, rmouse)
         If Panel2.Visible = True And Not zoom_diag Then
-            ' Readings are shown only while k is at most 300.2 and the humidity is not negative;
-            ' otherwise every field is cleared.
-            If k <= 300.2 And rmouse >= 0 Then 'humidité relative en %
+            ' Readings are shown only while hrmouse is at most 300.2 and the humidity is not
+            ' negative; otherwise every field is cleared.
+            If hrmouse <= 300.2 And rmouse >= 0 Then 'humidité relative en %
                 fond.Cursor = Cursors.Cross
                 val0.Text = " Température sèche : " + arrondi(tmouse).ToString + " °C"
-                val1.Text = " Humidité relative : " + Math.Round(CDbl(k), 1).ToString + " %"
-                val2.Text = " Enthalpie spécifique : " + arrondi(d).ToString + " kJ/kgas"
+                val1.Text = " Humidité relative : " + Math.Round(hrmouse, 1).ToString + " %"
+                val2.Text = " Enthalpie spécifique : " + arrondi(hmouse).ToString + " kJ/kgas"
                 val3.Text = " Humidité absolue : " + arrondi(rmouse).ToString + " geau/kgas"
-                val4.Text = " Température humide : " + arrondi(th_ts_fi(Val(Altitude.Text), tmouse, k)).ToString + " °C"
-                val5.Text = " Température de rosée : " + arrondi(tr_ts_fi(tmouse, k)).ToString + " °C"
-                val6.Text = " Volume massique : " & Math.Round(vm_ts_fi(Val(Altitude.Text), tmouse, k), 3) & " m3/kgas"
+                val4.Text = " Température humide : " + arrondi(th_ts_fi(Val(Altitude.Text), tmouse, hrmouse)).ToString + " °C"
+                val5.Text = " Température de rosée : " + arrondi(tr_ts_fi(tmouse, hrmouse)).ToString + " °C"
+                val6.Text = " Volume massique : " & Math.Round(vm_ts_fi(Val(Altitude.Text), tmouse, hrmouse), 3) & " m3/kgas"
                 val7.Text = " Pression de vapeur saturante : " & Math.Round(pvs(tmouse), 1) & " Pa"
                 val8.Text = " Pression partielle de vapeur : " & Math.Round(ppv_r(Val(Altitude.Text), rmouse), 1) & " Pa"
             Else
