@@ -150,13 +150,12 @@ Module equations
 #End Region
 #Region "ro_eg"
     Public Function ro_eg(ByVal t As Double) As Double
-        Dim re, Qeg As Double
+        Dim Qeg As Double
         Qeg = -0.00002 * t ^ 4 - 0.00238 * t ^ 3 - 0.112 * t ^ 2 - 3.27 * t
         If Qeg < 0 Then
             Qeg = 14
         End If
-        re = 0.0047 * Qeg ^ 2 + 1.4237 * Qeg + 1000
-        Return re
+        Return 0.0047 * Qeg ^ 2 + 1.4237 * Qeg + 1000
     End Function
 #End Region
 #Region "ro(ts,fi)"

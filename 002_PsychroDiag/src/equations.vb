@@ -55,12 +55,9 @@ Module equations
     End Function
     ' Calcul de l'enthalpie massique sensible sur pression barométrique
     Function h_ts_fi(ByVal haut As Single, ByVal t As Single, ByVal fi As Single) As Single
-        Dim h As Single
         ' r from r_ts_fi is in g per kg of dry air, so coeff_h_2 and coeff_h_3 must be scaled to
         ' that unit.
-        h = coeff_h_1 * t + r_ts_fi(haut, t, fi) * (coeff_h_2 + coeff_h_3 * t)
-
-        Return h
+        Return coeff_h_1 * t + r_ts_fi(haut, t, fi) * (coeff_h_2 + coeff_h_3 * t)
 
     End Function
 
